@@ -16,6 +16,10 @@ Public Class Form1Tests
         Return f.Controls.Find(name, True)(0)
     End Function
 
+    Private Shared Sub Click(f As Form1, name As String)
+        DirectCast(Part(f, name), Button).PerformClick()
+    End Sub
+
     Private Shared Function Clock(f As Form1) As Timer
         Return GetType(Form1).GetProperty("_Timer", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
     End Function
@@ -61,7 +65,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub StartShrinksToTheCornerAndCountsFromZero()
         Using f = Shown()
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             AssertCorner(f)
             Tick(f)
             Assert.Equal("00:00:01", Part(f, "lblTime").Text)
@@ -71,7 +75,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub EachTickAddsASecondAndHoursGoPast23()
         Using f = Shown()
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             Tick(f, 25 * 3600 + 3 * 60 + 7)
             Assert.Equal("25:03:07", Part(f, "lblTime").Text)
         End Using
@@ -80,12 +84,12 @@ Public Class Form1Tests
     <Fact>
     Public Sub PauseHoldsTheTimeAndContinueCarriesOn()
         Using f = Shown()
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             Tick(f, 5)
-            DirectCast(Part(f, "btnPause"), Button).PerformClick()
+            Click(f, "btnPause")
             AssertFullScreen(f, "CONTINUE", True)
             Assert.Equal("00:00:05", Part(f, "lblTime").Text)
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             AssertCorner(f)
             Tick(f)
             Assert.Equal("00:00:06", Part(f, "lblTime").Text)
@@ -95,11 +99,11 @@ Public Class Form1Tests
     <Fact>
     Public Sub StopGoesBackToStartAndTheNextStartCountsFromZero()
         Using f = Shown()
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             Tick(f, 5)
-            DirectCast(Part(f, "btnStop"), Button).PerformClick()
+            Click(f, "btnStop")
             AssertFullScreen(f, "START", False)
-            DirectCast(Part(f, "btnStart"), Button).PerformClick()
+            Click(f, "btnStart")
             Tick(f)
             Assert.Equal("00:00:01", Part(f, "lblTime").Text)
         End Using
