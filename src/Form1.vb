@@ -25,6 +25,7 @@ Partial Public Class Form1
     'permorming trivial task for now. clock.
     Private WithEvents _Timer As System.Windows.Forms.Timer
     Dim timeElapsed As TimeSpan
+    Dim lastTick As DateTime
     Dim Paused As Boolean = False
 
 
@@ -49,8 +50,10 @@ Partial Public Class Form1
         Else
             'set default value 
             timeElapsed = System.TimeSpan.Zero
+            lblTime.Text = "00:00:00"
         End If
 
+        lastTick = DateTime.UtcNow
         _Timer.Start()
         Minimize()
     End Sub
@@ -110,7 +113,10 @@ Partial Public Class Form1
     Private Sub _Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _Timer.Tick
         'show elapsed time here
 
-        timeElapsed = timeElapsed.Add(New TimeSpan(0, 0, 1))
+        ' Adds the real time since the last tick, as the timer may fire late or skip a second.
+        Dim tickTime As DateTime = DateTime.UtcNow
+        timeElapsed = timeElapsed.Add(tickTime - lastTick)
+        lastTick = tickTime
 
         ' Hours come from TotalHours so they keep counting past 23 instead of wrapping; 25 h 3
         ' min 7 s shows "25:03:07".

@@ -24,12 +24,11 @@ Public Class Form1Tests
         Return GetType(Form1).GetProperty("_Timer", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
     End Function
 
-    ' Raises the timer's own Tick event, as each elapsed second does.
-    Private Shared Sub Tick(f As Form1, Optional times As Integer = 1)
-        Dim onTick = GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic)
-        For i = 1 To times
-            onTick.Invoke(Clock(f), New Object() {EventArgs.Empty})
-        Next
+    ' Raises the timer's own Tick event once, as if it fired that many seconds after the last.
+    Private Shared Sub Tick(f As Form1, Optional seconds As Integer = 1)
+        Dim lastTick = GetType(Form1).GetField("lastTick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        lastTick.SetValue(f, CType(lastTick.GetValue(f), DateTime).AddSeconds(-seconds))
+        GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Clock(f), New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Sub AssertFullScreen(f As Form1, startText As String, timeShows As Boolean)
@@ -73,7 +72,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub EachTickAddsASecondAndHoursGoPast23()
+    Public Sub EachTickAddsTheRealTimeSinceTheLastAndHoursGoPast23()
         Using f = Shown()
             Click(f, "btnStart")
             Tick(f, 25 * 3600 + 3 * 60 + 7)
